@@ -1,0 +1,6 @@
+''' <summary>
+''' This interface declares no members and is unrelated to the Browser base class.
+''' </summary>
+Interface InternetExplorer
+
+End Interface
