@@ -207,10 +207,11 @@ End Class
 ''' </summary>
 Public Class FolderEntry
   ''' <summary>
-  ''' Creates a <b>FolderEntry</b> with empty collections of folders and bookmarks.
+  ''' Creates a <b>FolderEntry</b> with an empty name and empty collections of folders and bookmarks.
   ''' </summary>
   Public Sub New()
     MyBase.New()
+    m_name = ""
   End Sub
   Private m_name As String
   ''' <summary>

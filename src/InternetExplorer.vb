@@ -1,6 +1,171 @@
-''' <summary>
-''' This interface declares no members and is unrelated to the Browser base class.
-''' </summary>
-Interface InternetExplorer
+Public Class InternetExplorer
+    Inherits Browser
 
-End Interface
+#Region " Code "
+
+    ''' <summary>
+    ''' Returns the text after the last backslash, cut at its first dot; "C:\Fav\My.Site.url" gives
+    ''' "My".
+    ''' </summary>
+    Private Function getFileName(ByVal flname As String) As String
+        Dim idx As Integer = 0
+
+        For i As Integer = 1 To Len(flname)
+            If Mid(flname, i, 1) = "\" Then
+                idx = i
+            End If
+        Next
+
+        getFileName = Right(flname, Len(flname) - idx)
+        idx = InStr(getFileName, ".")
+
+        If idx <> 0 Then
+            getFileName = Left(getFileName, idx - 1)
+        End If
+    End Function
+
+    ''' <summary>
+    ''' Returns the trimmed text after the last dot, or "" when there is none; "a.b.url" gives
+    ''' "url".
+    ''' </summary>
+    Private Function getFileNameExt(ByVal fileName As String) As String
+        Dim extStartPosition As Integer
+        Dim extEndPosition As Integer
+
+        If InStr(fileName, ".") = 0 Then
+            getFileNameExt = ""
+        Else
+            extStartPosition = 1
+            Do
+                extStartPosition = InStr(extStartPosition, fileName, ".")
+                If extStartPosition = 0 Then
+                    Exit Do
+                End If
+
+                extStartPosition = extStartPosition + 1
+                ' Remembers the dot just found, so after the loop extEndPosition is the last dot.
+                extEndPosition = extStartPosition - 1
+            Loop
+
+            getFileNameExt = Trim(Mid(fileName, extEndPosition + 1))
+        End If
+
+    End Function
+
+    Private Function createFolderEntry(ByVal folderName As String) As FolderEntry
+        Dim currentFolderEntry As FolderEntry
+        currentFolderEntry = New FolderEntry
+        currentFolderEntry.Name = folderName
+        createFolderEntry = currentFolderEntry
+    End Function
+
+    Private Function createBookmarkEntry(ByVal bookmarkName As String, ByVal bookmarkDescription As String, ByVal bookmarkURL As String) As BookmarkEntry
+        Dim currentBookmarkEntry As BookmarkEntry
+        currentBookmarkEntry = New BookmarkEntry
+
+        currentBookmarkEntry.Name = bookmarkName
+        currentBookmarkEntry.Description = bookmarkDescription
+        currentBookmarkEntry.URL = bookmarkURL
+        createBookmarkEntry = currentBookmarkEntry
+    End Function
+
+    ''' <summary>
+    ''' currentDirectory must end with a backslash, because entry names are appended to it directly.
+    ''' </summary>
+    Private Sub parseFolder(ByRef currentFolderEntry As FolderEntry, ByVal currentDirectory As String)
+        Dim j As Integer
+        Dim q As Object = 0
+        Dim rdr As System.IO.StreamReader
+        Dim filePath As String = ""
+        Dim subFolderEntry As FolderEntry
+        Dim n As Object
+        Dim F As Collections.ObjectModel.ReadOnlyCollection(Of String)
+
+        'search for .URL files in the current directory level
+        If My.Computer.FileSystem.DirectoryExists(currentDirectory) Then
+            F = My.Computer.FileSystem.GetFiles(currentDirectory)
+
+            If F.Count > 0 Then
+                For q = 0 To F.Count - 1
+                    If UCase(getFileNameExt(F(q))) = "URL" Then
+
+                        rdr = My.Computer.FileSystem.OpenTextFileReader(F(q))
+
+                        Do While rdr.EndOfStream <> True
+                            filePath = rdr.ReadLine
+
+                            ' Only the first line longer than four characters that starts with
+                            ' "URL=" is used as the address.
+                            If filePath.Length > 4 Then
+                                If filePath.Substring(0, 4) = "URL=" Then
+                                    filePath = filePath.Substring(4, filePath.Length - 4)
+                                    Exit Do
+                                End If
+                            End If
+                        Loop
+                        rdr.Close()
+                        currentFolderEntry.addBookmarkEntry(createBookmarkEntry(getFileName(F(q)), "", filePath))
+                    End If
+                Next
+            End If
+        Else
+            MsgBox("Favorites directory (" & currentDirectory & ") not found!")
+        End If
+
+        n = Dir(currentDirectory, FileAttribute.Directory)
+        j = 0
+
+        Do While n <> "" 'get the first sub folder at this level
+            ' Dir with the Directory flag returns files too, so only real folders are recursed
+            ' into.
+            If (GetAttr(currentDirectory & n) And FileAttribute.Directory) = FileAttribute.Directory Then 'check if the first result is a folder
+                subFolderEntry = createFolderEntry(n) ' if so create a folder entry
+                currentFolderEntry.addFolderEntry(subFolderEntry)
+                parseFolder(subFolderEntry, currentDirectory & n & "\")
+                ' The recursive call reuses Dir's single enumeration, so listing restarts here and
+                ' skips the j entries already seen; for a folder at entry 2, counting from 0, two
+                ' Dir() calls land back on it.
+                n = Dir(currentDirectory, FileAttribute.Directory)
+                For q = 1 To j
+                    n = Dir()
+                Next
+            Else
+            End If
+            j = j + 1
+            If n <> "" Then n = Dir() 'get the next subfolder at this level
+        Loop
+    End Sub
+
+#End Region
+
+#Region " Overrides "
+
+    Public Overrides Sub import(ByRef bookmanRoot As FolderEntry)
+        Dim browserRootFolderString As String
+        Dim browserRootFolderEntry As FolderEntry = New FolderEntry
+        Dim folderNameString As String
+
+        ' The appended backslash is what parseFolder needs to join names.
+        browserRootFolderString = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", "Favorites", Nothing) & "\"
+        folderNameString = "Internet Explorer Favorites"
+
+        browserRootFolderEntry.Name = folderNameString
+        browserRootFolderEntry.Description = "Microsoft Internet Explorer Favorites Imports"
+        parseFolder(browserRootFolderEntry, browserRootFolderString)
+
+        ' The whole tree is parsed first; the duplicate test then depends on how FolderEntry
+        ' compares in IndexOf.
+        If bookmanRoot.SubFolders.IndexOf(browserRootFolderEntry) < 0 Then
+            bookmanRoot.addFolderEntry(browserRootFolderEntry)
+        Else
+            MsgBox("Folder already exists")
+        End If
+
+    End Sub
+
+    Public Overrides Sub export(ByRef bookmanRoot As FolderEntry)
+
+    End Sub
+
+#End Region
+End Class
