@@ -197,8 +197,12 @@ Public Class BookmarkManager
     newParent.addBookmarkEntry(bookmark)
   End Sub
   Public Sub importFromBrowser()
+    Dim browser As New InternetExplorer
+    browser.import(m_root)
   End Sub
   Public Sub exportToBrowser()
+    Dim browser As New InternetExplorer
+    browser.export(m_root)
   End Sub
 End Class
 

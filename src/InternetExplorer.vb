@@ -4,14 +4,14 @@ Public Class InternetExplorer
 #Region " Code "
 
     ''' <summary>
-    ''' Returns the text after the last backslash, cut at its first dot; "C:\Fav\My.Site.url" gives
-    ''' "My".
+    ''' Returns the text after the last backslash or directory separator, cut at its first dot;
+    ''' "C:\Fav\My.Site.url" gives "My".
     ''' </summary>
     Private Function getFileName(ByVal flname As String) As String
         Dim idx As Integer = 0
 
         For i As Integer = 1 To Len(flname)
-            If Mid(flname, i, 1) = "\" Then
+            If Mid(flname, i, 1) = "\" Or Mid(flname, i, 1) = IO.Path.DirectorySeparatorChar Then
                 idx = i
             End If
         Next
@@ -136,6 +136,19 @@ Public Class InternetExplorer
         Loop
     End Sub
 
+    ''' <summary>
+    ''' The reverse of parseFolder: a directory for each subfolder and a .url file for each bookmark.
+    ''' </summary>
+    Private Sub writeFolder(ByVal currentFolderEntry As FolderEntry, ByVal currentDirectory As String)
+        For Each subFolderEntry As FolderEntry In currentFolderEntry.SubFolders
+            My.Computer.FileSystem.CreateDirectory(currentDirectory & subFolderEntry.Name)
+            writeFolder(subFolderEntry, currentDirectory & subFolderEntry.Name & "\")
+        Next
+        For Each bookmark As BookmarkEntry In currentFolderEntry.BookmarkEntries
+            My.Computer.FileSystem.WriteAllText(currentDirectory & bookmark.Name & ".url", "[InternetShortcut]" & vbCrLf & "URL=" & bookmark.URL & vbCrLf, False, System.Text.Encoding.Default)
+        Next
+    End Sub
+
 #End Region
 
 #Region " Overrides "
@@ -164,7 +177,7 @@ Public Class InternetExplorer
     End Sub
 
     Public Overrides Sub export(ByRef bookmanRoot As FolderEntry)
-
+        writeFolder(bookmanRoot, My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", "Favorites", Nothing) & "\")
     End Sub
 
 #End Region
