@@ -145,7 +145,7 @@ Public Class InternetExplorer
             writeFolder(subFolderEntry, currentDirectory & subFolderEntry.Name & "\")
         Next
         For Each bookmark As BookmarkEntry In currentFolderEntry.BookmarkEntries
-            My.Computer.FileSystem.WriteAllText(currentDirectory & bookmark.Name & ".url", "[InternetShortcut]" & vbCrLf & "URL=" & bookmark.URL & vbCrLf, False, System.Text.Encoding.Default)
+            My.Computer.FileSystem.WriteAllText(currentDirectory & bookmark.Name & ".url", "[InternetShortcut]" & vbCrLf & "URL=" & bookmark.URL & vbCrLf, False, New System.Text.UTF8Encoding(False))
         Next
     End Sub
 
