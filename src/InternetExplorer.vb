@@ -137,6 +137,14 @@ Public Class InternetExplorer
     End Sub
 
     ''' <summary>
+    ''' The Favorites folder named by the registry, with the backslash that parseFolder and
+    ''' writeFolder need to join names.
+    ''' </summary>
+    Private Function favoritesDirectory() As String
+        Return My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", "Favorites", Nothing) & "\"
+    End Function
+
+    ''' <summary>
     ''' The reverse of parseFolder: a directory for each subfolder and a .url file for each bookmark.
     ''' </summary>
     Private Sub writeFolder(ByVal currentFolderEntry As FolderEntry, ByVal currentDirectory As String)
@@ -158,8 +166,7 @@ Public Class InternetExplorer
         Dim browserRootFolderEntry As FolderEntry = New FolderEntry
         Dim folderNameString As String
 
-        ' The appended backslash is what parseFolder needs to join names.
-        browserRootFolderString = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", "Favorites", Nothing) & "\"
+        browserRootFolderString = favoritesDirectory()
         folderNameString = "Internet Explorer Favorites"
 
         browserRootFolderEntry.Name = folderNameString
@@ -177,7 +184,7 @@ Public Class InternetExplorer
     End Sub
 
     Public Overrides Sub export(ByRef bookmanRoot As FolderEntry)
-        writeFolder(bookmanRoot, My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", "Favorites", Nothing) & "\")
+        writeFolder(bookmanRoot, favoritesDirectory())
     End Sub
 
 #End Region
