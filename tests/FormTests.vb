@@ -138,4 +138,58 @@ Public Class FormTests
         Assert.Same(m_b, m_bookman.RootFolder.SubFolders.Single)
     End Sub
 
+    <Fact>
+    Public Sub MainWindowStartsWithTheSampleAndSavesOnClosing()
+        Dim file As String = IO.Path.Combine(Global.BookmarkManager.My.MyProject.Application.Info.DirectoryPath, "bookmarks.xml")
+        Dim kept As String = file & ".kept"
+        If IO.File.Exists(file) Then IO.File.Move(file, kept)
+        Try
+            m_main.Show()
+            Assert.Equal("BookIt", m_main.tvHierarchy.Nodes.Cast(Of TreeNode).Single.Text)
+            m_main.m_bookman.RootFolder.addFolderEntry(New FolderEntry With {.Name = "Saved"})
+            m_main.Close()
+            Using again As New frmMain
+                again.Show()
+                Assert.NotNull(again.tvHierarchy.Nodes.Cast(Of TreeNode).SingleOrDefault(Function(node) node.Text = "Saved"))
+            End Using
+        Finally
+            IO.File.Delete(file)
+            If IO.File.Exists(kept) Then IO.File.Move(kept, file)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NewFolderInTheBookmarkEditorJoinsItsTreeAndTheMainWindows()
+        Dim forms As Global.BookmarkManager.My.MyProject.MyForms = Global.BookmarkManager.My.MyProject.Forms
+        m_bookman.RootFolder.displayHierarchy(forms.frmMain.tvHierarchy, Nothing)
+        Using answer As New Timer With {.Interval = 50}, editor As New frmBookmarkEditor
+            AddHandler answer.Tick, Sub()
+                                        Dim ufe As frmFolderEditor = Application.OpenForms.OfType(Of frmFolderEditor).FirstOrDefault
+                                        If ufe Is Nothing Then Exit Sub
+                                        answer.Stop()
+                                        ufe.txtName.Text = "B1"
+                                        ufe.cmdOK.PerformClick()
+                                    End Sub
+            editor.Init(m_bookman, New BookmarkEntry, m_b)
+            editor.Show()
+            answer.Start()
+            editor.cmdNewFolder.PerformClick()
+            Dim b1 As FolderEntry = m_b.SubFolders.Single
+            Assert.Equal("B1", b1.Name)
+            Assert.Same(b1, editor.tvHierarchy.SelectedNode.Tag)
+            Assert.Same(m_b, m_main.FindNode(forms.frmMain.tvHierarchy, b1).Parent.Tag)
+        End Using
+        forms.frmMain = Nothing
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsTheVersionCopyrightAndDescription()
+        Using about As New frmAbout
+            about.Show()
+            Assert.Equal("Version 1.0", about.txtVersion.Text)
+            Assert.Equal("Copyright © the Bookmark Manager authors", about.txtCompanyName.Text)
+            Assert.Equal("Keeps web bookmarks in folders and saves them to an XML file.", about.txtDescription.Text)
+        End Using
+    End Sub
+
 End Class
