@@ -103,19 +103,20 @@ Public Class frmBookmarkEditor
     Private Sub cmdNewFolder_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdNewFolder.Click
         Dim ufe As New frmFolderEditor
         Dim temp As New FolderEntry
-        ufe.Init(m_bookman, temp, DirectCast(tvHierarchy.SelectedNode.Tag, FolderEntry))
+        ufe.Init(m_bookman, temp, If(tvHierarchy.SelectedNode Is Nothing, m_bookman.RootFolder, DirectCast(tvHierarchy.SelectedNode.Tag, FolderEntry)))
         If ufe.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim tmp As TreeNode
             Dim nw As TreeNode
             tmp = frmMain.FindNode(tvHierarchy, temp.Parent)
             nw = New TreeNode(temp.Name)
             nw.Tag = temp
-            tmp.Nodes.Add(nw)
+            ' The root has no node of its own, so its subfolders go to the top level.
+            If tmp Is Nothing Then tvHierarchy.Nodes.Add(nw) Else tmp.Nodes.Add(nw)
             tvHierarchy.SelectedNode = nw
             tmp = frmMain.FindNode(frmMain.tvHierarchy, temp.Parent)
             ' A TreeNode can belong to only one TreeView, so the main window's tree gets a clone.
             nw = DirectCast(nw.Clone, TreeNode)
-            tmp.Nodes.Add(nw)
+            If tmp Is Nothing Then frmMain.tvHierarchy.Nodes.Add(nw) Else tmp.Nodes.Add(nw)
         End If
     End Sub
 

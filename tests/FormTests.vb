@@ -158,9 +158,12 @@ Public Class FormTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub NewFolderInTheBookmarkEditorJoinsItsTreeAndTheMainWindows()
+    <Theory>
+    <InlineData(True)>
+    <InlineData(False)>
+    Public Sub NewFolderInTheBookmarkEditorJoinsItsTreeAndTheMainWindows(ByVal underB As Boolean)
         Dim forms As Global.BookmarkManager.My.MyProject.MyForms = Global.BookmarkManager.My.MyProject.Forms
+        Dim parent As FolderEntry = If(underB, m_b, m_bookman.RootFolder)
         m_bookman.RootFolder.displayHierarchy(forms.frmMain.tvHierarchy, Nothing)
         Using answer As New Timer With {.Interval = 50}, editor As New frmBookmarkEditor
             AddHandler answer.Tick, Sub()
@@ -170,14 +173,15 @@ Public Class FormTests
                                         ufe.txtName.Text = "B1"
                                         ufe.cmdOK.PerformClick()
                                     End Sub
-            editor.Init(m_bookman, New BookmarkEntry, m_b)
+            editor.Init(m_bookman, New BookmarkEntry, If(underB, m_b, Nothing))
             editor.Show()
             answer.Start()
             editor.cmdNewFolder.PerformClick()
-            Dim b1 As FolderEntry = m_b.SubFolders.Single
+            Dim b1 As FolderEntry = parent.SubFolders.Last
             Assert.Equal("B1", b1.Name)
             Assert.Same(b1, editor.tvHierarchy.SelectedNode.Tag)
-            Assert.Same(m_b, m_main.FindNode(forms.frmMain.tvHierarchy, b1).Parent.Tag)
+            Assert.Same(m_main.FindNode(editor.tvHierarchy, parent), editor.tvHierarchy.SelectedNode.Parent)
+            Assert.Same(m_main.FindNode(forms.frmMain.tvHierarchy, parent), m_main.FindNode(forms.frmMain.tvHierarchy, b1).Parent)
         End Using
         forms.frmMain = Nothing
     End Sub
