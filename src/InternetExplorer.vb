@@ -4,8 +4,8 @@ Public Class InternetExplorer
 #Region " Code "
 
     ''' <summary>
-    ''' Returns the text after the last backslash or directory separator, cut at its first dot;
-    ''' "C:\Fav\My.Site.url" gives "My".
+    ''' Returns the text after the last backslash or directory separator, cut at its last dot;
+    ''' "C:\Fav\My.Site.url" gives "My.Site".
     ''' </summary>
     Private Function getFileName(ByVal flname As String) As String
         Dim idx As Integer = 0
@@ -17,7 +17,7 @@ Public Class InternetExplorer
         Next
 
         getFileName = Right(flname, Len(flname) - idx)
-        idx = InStr(getFileName, ".")
+        idx = InStrRev(getFileName, ".")
 
         If idx <> 0 Then
             getFileName = Left(getFileName, idx - 1)
@@ -173,9 +173,9 @@ Public Class InternetExplorer
         browserRootFolderEntry.Description = "Microsoft Internet Explorer Favorites Imports"
         parseFolder(browserRootFolderEntry, browserRootFolderString)
 
-        ' The whole tree is parsed first; the duplicate test then depends on how FolderEntry
-        ' compares in IndexOf.
-        If bookmanRoot.SubFolders.IndexOf(browserRootFolderEntry) < 0 Then
+        ' The whole tree is parsed first; a folder of the root with the same name counts as a
+        ' duplicate.
+        If Not bookmanRoot.SubFolders.Exists(Function(folder) folder.Name = folderNameString) Then
             bookmanRoot.addFolderEntry(browserRootFolderEntry)
         Else
             MsgBox("Folder already exists")

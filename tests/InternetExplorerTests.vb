@@ -37,6 +37,7 @@ Public Class InternetExplorerTests
         writeUrl("Work/Two.url", "http://two.example/a")
         writeUrl("Work/Deep/Three.url", "http://three.example/")
         writeUrl("News/Daily.url", "http://news.example/")
+        writeUrl("My.Site.url", "http://my.example/")
         System.IO.File.WriteAllText(Path.Combine(m_favorites, "Work/notes.txt"), "URL=http://not.example/")
         Dim bm As New BookmarkManager
 
@@ -44,7 +45,8 @@ Public Class InternetExplorerTests
 
         Dim favorites As FolderEntry = bm.RootFolder.SubFolders.Single
         Assert.Equal("Internet Explorer Favorites", favorites.Name)
-        Assert.Equal("News/" & vbLf & "  Daily http://news.example/" & vbLf &
+        Assert.Equal("My.Site http://my.example/" & vbLf &
+                     "News/" & vbLf & "  Daily http://news.example/" & vbLf &
                      "One http://one.example/" & vbLf &
                      "Work/" & vbLf & "  Deep/" & vbLf & "    Three http://three.example/" & vbLf & "  Two http://two.example/a" & vbLf,
                      BookmarkManagerTests.describe(favorites))
@@ -60,6 +62,24 @@ Public Class InternetExplorerTests
 
         Assert.True(System.IO.File.Exists(Path.Combine(m_favorites, "A/One.url")))
         Assert.Equal(BookmarkManagerTests.describe(bm.RootFolder), BookmarkManagerTests.describe(back.RootFolder.SubFolders.Single))
+    End Sub
+
+    <Fact>
+    Public Sub ASecondImportShowsFolderAlreadyExistsAndAddsNoSecondFolder()
+        writeUrl("One.url", "http://one.example/")
+        Dim bm As New BookmarkManager
+        bm.importFromBrowser()
+        Using answer As New Timer With {.Interval = 50}
+            AddHandler answer.Tick, Sub()
+                                        Dim box As Form = Application.OpenForms.OfType(Of Form).FirstOrDefault
+                                        If box Is Nothing Then Exit Sub
+                                        answer.Stop()
+                                        box.Close()
+                                    End Sub
+            answer.Start()
+            bm.importFromBrowser()
+        End Using
+        Assert.Single(bm.RootFolder.SubFolders)
     End Sub
 
 End Class
