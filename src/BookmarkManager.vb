@@ -107,10 +107,9 @@ Public Class BookmarkManager
     Dim subFolder As FolderEntry
     Dim bookmark As BookmarkEntry
 
-    ' Each child is cast to XmlElement. Whitespace nodes are dropped because PreserveWhitespace
-    ' defaults to False, but a comment or text node here fails the cast. Elements with other names
-    ' are skipped.
-    For Each node In Element.ChildNodes
+    ' Only child elements are read, so comments and text between them are skipped. Elements with
+    ' other names are skipped too.
+    For Each node In Element.SelectNodes("*")
       If node.Name = "group" Then
         subFolder = New FolderEntry
         ' GetAttribute returns "" when title is absent, so an untitled group loads with an empty
@@ -180,7 +179,9 @@ Public Class BookmarkManager
   Public Sub moveFolder(ByVal folder As FolderEntry, ByVal newParent As FolderEntry)
     ' The removal clears Parent and the add then sets it, so swapping these lines would leave
     ' Parent as Nothing. folder.Parent must be set, so the root cannot be moved. Moving a folder
-    ' to its own parent puts it last.
+    ' to its own parent puts it last. A move into the folder itself or one of its own subfolders
+    ' would cut it off from the tree in a cycle, so that move does nothing.
+    If newParent.isWithin(folder) Then Exit Sub
     folder.Parent.deleteFolderEntry(folder)
     newParent.addFolderEntry(folder)
   End Sub
@@ -366,6 +367,17 @@ Public Class FolderEntry
       Return m_parent.Path & m_name & "/"
     End Get
   End Property
+  ''' <summary>
+  ''' True when this folder is <paramref name="folder" /> or lies anywhere under it.
+  ''' </summary>
+  Public Function isWithin(ByVal folder As FolderEntry) As Boolean
+    Dim ancestor As FolderEntry = Me
+    Do While ancestor IsNot Nothing
+      If ancestor Is folder Then Return True
+      ancestor = ancestor.Parent
+    Loop
+    Return False
+  End Function
   ''' <summary>
   ''' Adds a <b>newFolder</b> into the <b>SubFolders</b> List for the calling <b>FolderEntry</b>.
   ''' </summary>

@@ -42,7 +42,8 @@ Public Class frmBookmarkEditor
         Try
             If txtName.Text = "" Then
                 Throw New InvalidDataException("You must enter a valid name")
-            ElseIf txtName.Text.ToLower <> m_bookmark.Name.ToLower Then
+            ElseIf txtName.Text.ToLower <> m_bookmark.Name.ToLower OrElse _
+                    DirectCast(tvHierarchy.SelectedNode.Tag, FolderEntry) IsNot m_bookmark.Parent Then
                 ' Needs a selected node whose Tag is a FolderEntry.
                 For Each bm As BookmarkEntry In DirectCast(tvHierarchy.SelectedNode.Tag, FolderEntry).BookmarkEntries
                     If bm.Name.ToLower = txtName.Text.ToLower Then

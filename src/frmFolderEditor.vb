@@ -17,10 +17,13 @@ Public Class frmFolderEditor
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         Try
             If (txtName.Text = "") Then Throw New Exception("You must enter a valid folder name")
+            If CType(tvHierarchy.SelectedNode.Tag, FolderEntry).isWithin(m_folder) Then _
+                Throw New Exception("A folder cannot be moved into itself or into one of its own folders.")
 
-            ' Names are compared case-insensitively. A name unchanged apart from case skips the
-            ' duplicate check.
-            If (Not txtName.Text.ToLower = m_folder.Name.ToLower) Then
+            ' Names are compared case-insensitively. A name unchanged apart from case, kept in the
+            ' same parent, skips the duplicate check.
+            If (Not txtName.Text.ToLower = m_folder.Name.ToLower) OrElse _
+                (Not CType(tvHierarchy.SelectedNode.Tag, FolderEntry) Is m_folder.Parent) Then
                 For Each folder As FolderEntry In CType(tvHierarchy.SelectedNode.Tag, FolderEntry).SubFolders
                     If (folder.Name.ToLower = txtName.Text.ToLower) Then _
                         Throw New Exception("A folder by this name already exists in the selected folder." & vbCrLf & _

@@ -163,12 +163,6 @@ Public Class frmMain
     Friend Sub dropOn(ByVal data As IDataObject, ByVal newParent As FolderEntry)
         If data.GetDataPresent(GetType(TreeNode)) Then
             Dim folder As FolderEntry = DirectCast(DirectCast(data.GetData(GetType(TreeNode)), TreeNode).Tag, FolderEntry)
-            ' A folder dropped on itself or on one of its own subfolders would be cut off from the tree.
-            Dim ancestor As FolderEntry = newParent
-            Do While ancestor IsNot Nothing
-                If ancestor Is folder Then Exit Sub
-                ancestor = ancestor.Parent
-            Loop
             m_bookman.moveFolder(folder, newParent)
         ElseIf data.GetDataPresent(GetType(ListViewItem)) Then
             m_bookman.moveBookmark(DirectCast(DirectCast(data.GetData(GetType(ListViewItem)), ListViewItem).Tag, BookmarkEntry), newParent)

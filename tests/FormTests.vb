@@ -96,6 +96,19 @@ Public Class FormTests
     End Sub
 
     <Fact>
+    Public Sub FolderEditorRefusesAMoveIntoTheFoldersOwnSubfolder()
+        Using editor As New frmFolderEditor
+            editor.Init(m_bookman, m_a, m_a.Parent)
+            editor.Show()
+            editor.tvHierarchy.SelectedNode = m_main.FindNode(editor.tvHierarchy, m_a.SubFolders(0))
+            editor.cmdOK.PerformClick()
+            Assert.NotEqual(DialogResult.OK, editor.DialogResult)
+        End Using
+        Assert.Same(m_bookman.RootFolder, m_a.Parent)
+        Assert.Same(m_a, m_a.SubFolders(0).Parent)
+    End Sub
+
+    <Fact>
     Public Sub FindNodeFindsAFolderAtAnyDepth()
         Dim tv As New TreeView
         m_bookman.RootFolder.displayHierarchy(tv, Nothing)
