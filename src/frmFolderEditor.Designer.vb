@@ -23,7 +23,7 @@ Partial Class frmFolderEditor
         Me.tvHierarchy = New System.Windows.Forms.TreeView
         Me.cmdCancel = New System.Windows.Forms.Button
         Me.cmdOK = New System.Windows.Forms.Button
-        Me.lblDescription = New System.Windows.Forms.Label
+        Me.lblFolder = New System.Windows.Forms.Label
         Me.lblName = New System.Windows.Forms.Label
         Me.txtName = New System.Windows.Forms.TextBox
         Me.ttInvalid = New System.Windows.Forms.ToolTip(Me.components)
@@ -54,14 +54,14 @@ Partial Class frmFolderEditor
         Me.cmdOK.TabIndex = 24
         Me.cmdOK.Text = "OK"
         '
-        'lblDescription
+        'lblFolder
         '
-        Me.lblDescription.AutoSize = True
-        Me.lblDescription.Location = New System.Drawing.Point(12, 45)
-        Me.lblDescription.Name = "lblDescription"
-        Me.lblDescription.Size = New System.Drawing.Size(36, 13)
-        Me.lblDescription.TabIndex = 17
-        Me.lblDescription.Text = "Folder"
+        Me.lblFolder.AutoSize = True
+        Me.lblFolder.Location = New System.Drawing.Point(12, 45)
+        Me.lblFolder.Name = "lblFolder"
+        Me.lblFolder.Size = New System.Drawing.Size(36, 13)
+        Me.lblFolder.TabIndex = 17
+        Me.lblFolder.Text = "Folder"
         '
         'lblName
         '
@@ -95,7 +95,7 @@ Partial Class frmFolderEditor
         Me.Controls.Add(Me.tvHierarchy)
         Me.Controls.Add(Me.cmdCancel)
         Me.Controls.Add(Me.cmdOK)
-        Me.Controls.Add(Me.lblDescription)
+        Me.Controls.Add(Me.lblFolder)
         Me.Controls.Add(Me.lblName)
         Me.Controls.Add(Me.txtName)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
@@ -112,7 +112,7 @@ Partial Class frmFolderEditor
     Friend WithEvents tvHierarchy As System.Windows.Forms.TreeView
     Friend WithEvents cmdCancel As System.Windows.Forms.Button
     Friend WithEvents cmdOK As System.Windows.Forms.Button
-    Friend WithEvents lblDescription As System.Windows.Forms.Label
+    Friend WithEvents lblFolder As System.Windows.Forms.Label
     Friend WithEvents lblName As System.Windows.Forms.Label
     Friend WithEvents txtName As System.Windows.Forms.TextBox
     Friend WithEvents ttInvalid As System.Windows.Forms.ToolTip

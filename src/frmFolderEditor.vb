@@ -56,7 +56,7 @@ Public Class frmFolderEditor
         Me.Close()
     End Sub
 
-    Private Sub BookmarkEditor_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmFolderEditor_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         tvHierarchy.ImageList = frmMain.tvHierarchy.ImageList
     End Sub
 

@@ -6,7 +6,7 @@ Public NotInheritable Class frmSplash
     ''' Version.Text is its own format string, so this must run only once, while it still holds the
     ''' designer text.
     ''' </summary>
-    Private Sub frmSlash_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSplash_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Set title.
         If My.Application.Info.Title <> "" Then
             ApplicationTitle.Text = My.Application.Info.Title
