@@ -339,7 +339,7 @@ Public Class FolderEntry
   ''' <remarks></remarks>
   Public Shared Sub displayHierarchy(ByVal tvNodes As TreeNodeCollection, ByVal folder As FolderEntry, ByVal DefaultSelection As FolderEntry)
       Dim node As New TreeNode(folder.Name)
-      Dim folder2 As FolderEntry
+      Dim subFolder As FolderEntry
       ' Tag maps a selected node back to its FolderEntry.
       node.Tag = folder
       ' The node is added before it is selected, because node.TreeView is Nothing until the node
@@ -350,8 +350,8 @@ Public Class FolderEntry
       If Object.ReferenceEquals(folder, DefaultSelection) Then
           node.TreeView.SelectedNode = node
       End If
-      For Each folder2 In folder.SubFolders
-          displayHierarchy(node.Nodes, folder2, DefaultSelection)
+      For Each subFolder In folder.SubFolders
+          displayHierarchy(node.Nodes, subFolder, DefaultSelection)
       Next
   End Sub
   ''' <summary>

@@ -103,21 +103,21 @@ Public Class frmBookmarkEditor
 
     Private Sub cmdNewFolder_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdNewFolder.Click
         Dim ufe As New frmFolderEditor
-        Dim temp As New FolderEntry
-        ufe.Init(m_bookman, temp, If(tvHierarchy.SelectedNode Is Nothing, m_bookman.RootFolder, DirectCast(tvHierarchy.SelectedNode.Tag, FolderEntry)))
+        Dim newFolder As New FolderEntry
+        ufe.Init(m_bookman, newFolder, If(tvHierarchy.SelectedNode Is Nothing, m_bookman.RootFolder, DirectCast(tvHierarchy.SelectedNode.Tag, FolderEntry)))
         If ufe.ShowDialog = Windows.Forms.DialogResult.OK Then
-            Dim tmp As TreeNode
-            Dim nw As TreeNode
-            tmp = frmMain.FindNode(tvHierarchy, temp.Parent)
-            nw = New TreeNode(temp.Name)
-            nw.Tag = temp
+            Dim parentNode As TreeNode
+            Dim newNode As TreeNode
+            parentNode = frmMain.FindNode(tvHierarchy, newFolder.Parent)
+            newNode = New TreeNode(newFolder.Name)
+            newNode.Tag = newFolder
             ' The root has no node of its own, so its subfolders go to the top level.
-            If tmp Is Nothing Then tvHierarchy.Nodes.Add(nw) Else tmp.Nodes.Add(nw)
-            tvHierarchy.SelectedNode = nw
-            tmp = frmMain.FindNode(frmMain.tvHierarchy, temp.Parent)
+            If parentNode Is Nothing Then tvHierarchy.Nodes.Add(newNode) Else parentNode.Nodes.Add(newNode)
+            tvHierarchy.SelectedNode = newNode
+            parentNode = frmMain.FindNode(frmMain.tvHierarchy, newFolder.Parent)
             ' A TreeNode can belong to only one TreeView, so the main window's tree gets a clone.
-            nw = DirectCast(nw.Clone, TreeNode)
-            If tmp Is Nothing Then frmMain.tvHierarchy.Nodes.Add(nw) Else tmp.Nodes.Add(nw)
+            newNode = DirectCast(newNode.Clone, TreeNode)
+            If parentNode Is Nothing Then frmMain.tvHierarchy.Nodes.Add(newNode) Else parentNode.Nodes.Add(newNode)
         End If
     End Sub
 
