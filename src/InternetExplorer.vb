@@ -74,37 +74,37 @@ Public Class InternetExplorer
     ''' </summary>
     Private Sub parseFolder(ByRef currentFolderEntry As FolderEntry, ByVal currentDirectory As String)
         Dim j As Integer
-        Dim q As Object = 0
+        Dim q As Integer
         Dim rdr As System.IO.StreamReader
-        Dim filePath As String = ""
+        Dim url As String = ""
         Dim subFolderEntry As FolderEntry
-        Dim n As Object
-        Dim F As Collections.ObjectModel.ReadOnlyCollection(Of String)
+        Dim entryName As String
+        Dim files As Collections.ObjectModel.ReadOnlyCollection(Of String)
 
         'search for .URL files in the current directory level
         If My.Computer.FileSystem.DirectoryExists(currentDirectory) Then
-            F = My.Computer.FileSystem.GetFiles(currentDirectory)
+            files = My.Computer.FileSystem.GetFiles(currentDirectory)
 
-            If F.Count > 0 Then
-                For q = 0 To F.Count - 1
-                    If UCase(getFileNameExt(F(q))) = "URL" Then
+            If files.Count > 0 Then
+                For q = 0 To files.Count - 1
+                    If UCase(getFileNameExt(files(q))) = "URL" Then
 
-                        rdr = My.Computer.FileSystem.OpenTextFileReader(F(q))
+                        rdr = My.Computer.FileSystem.OpenTextFileReader(files(q))
 
                         Do While rdr.EndOfStream <> True
-                            filePath = rdr.ReadLine
+                            url = rdr.ReadLine
 
                             ' Only the first line longer than four characters that starts with
                             ' "URL=" is used as the address.
-                            If filePath.Length > 4 Then
-                                If filePath.Substring(0, 4) = "URL=" Then
-                                    filePath = filePath.Substring(4, filePath.Length - 4)
+                            If url.Length > 4 Then
+                                If url.Substring(0, 4) = "URL=" Then
+                                    url = url.Substring(4, url.Length - 4)
                                     Exit Do
                                 End If
                             End If
                         Loop
                         rdr.Close()
-                        currentFolderEntry.addBookmarkEntry(createBookmarkEntry(getFileName(F(q)), "", filePath))
+                        currentFolderEntry.addBookmarkEntry(createBookmarkEntry(getFileName(files(q)), "", url))
                     End If
                 Next
             End If
@@ -112,27 +112,27 @@ Public Class InternetExplorer
             MsgBox("Favorites directory (" & currentDirectory & ") not found!")
         End If
 
-        n = Dir(currentDirectory, FileAttribute.Directory)
+        entryName = Dir(currentDirectory, FileAttribute.Directory)
         j = 0
 
-        Do While n <> "" 'get the first sub folder at this level
+        Do While entryName <> "" 'get the first sub folder at this level
             ' Dir with the Directory flag returns files too, so only real folders are recursed
             ' into.
-            If (GetAttr(currentDirectory & n) And FileAttribute.Directory) = FileAttribute.Directory Then 'check if the first result is a folder
-                subFolderEntry = createFolderEntry(n) ' if so create a folder entry
+            If (GetAttr(currentDirectory & entryName) And FileAttribute.Directory) = FileAttribute.Directory Then 'check if the first result is a folder
+                subFolderEntry = createFolderEntry(entryName) ' if so create a folder entry
                 currentFolderEntry.addFolderEntry(subFolderEntry)
-                parseFolder(subFolderEntry, currentDirectory & n & "\")
+                parseFolder(subFolderEntry, currentDirectory & entryName & "\")
                 ' The recursive call reuses Dir's single enumeration, so listing restarts here and
                 ' skips the j entries already seen; for a folder at entry 2, counting from 0, two
                 ' Dir() calls land back on it.
-                n = Dir(currentDirectory, FileAttribute.Directory)
+                entryName = Dir(currentDirectory, FileAttribute.Directory)
                 For q = 1 To j
-                    n = Dir()
+                    entryName = Dir()
                 Next
             Else
             End If
             j = j + 1
-            If n <> "" Then n = Dir() 'get the next subfolder at this level
+            If entryName <> "" Then entryName = Dir() 'get the next subfolder at this level
         Loop
     End Sub
 
