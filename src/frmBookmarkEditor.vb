@@ -43,7 +43,7 @@ Public Class frmBookmarkEditor
             If txtName.Text = "" Then
                 Throw New InvalidDataException("You must enter a valid name")
             ElseIf txtName.Text.ToLower <> m_bookmark.Name.ToLower OrElse _
-                    DirectCast(tvHierarchy.SelectedNode.Tag, FolderEntry) IsNot m_bookmark.Parent Then
+                    tvHierarchy.SelectedNode.Tag IsNot m_bookmark.Parent Then
                 ' Needs a selected node whose Tag is a FolderEntry.
                 For Each bm As BookmarkEntry In DirectCast(tvHierarchy.SelectedNode.Tag, FolderEntry).BookmarkEntries
                     If bm.Name.ToLower = txtName.Text.ToLower Then
@@ -64,7 +64,7 @@ Public Class frmBookmarkEditor
         m_bookmark.Starred = chkStarred.Checked
         ' The entry leaves its old folder before joining the new one; an entry with no parent is
         ' only added.
-        If Not Object.ReferenceEquals(DirectCast(tvHierarchy.SelectedNode.Tag, FolderEntry), m_bookmark.Parent) Then
+        If Not Object.ReferenceEquals(tvHierarchy.SelectedNode.Tag, m_bookmark.Parent) Then
             If m_bookmark.Parent IsNot Nothing Then
                 m_bookmark.Parent.deleteBookmarkEntry(m_bookmark)
             End If

@@ -23,7 +23,7 @@ Public Class frmFolderEditor
             ' Names are compared case-insensitively. A name unchanged apart from case, kept in the
             ' same parent, skips the duplicate check.
             If (Not txtName.Text.ToLower = m_folder.Name.ToLower) OrElse _
-                (Not CType(tvHierarchy.SelectedNode.Tag, FolderEntry) Is m_folder.Parent) Then
+                (Not tvHierarchy.SelectedNode.Tag Is m_folder.Parent) Then
                 For Each folder As FolderEntry In CType(tvHierarchy.SelectedNode.Tag, FolderEntry).SubFolders
                     If (folder.Name.ToLower = txtName.Text.ToLower) Then _
                         Throw New Exception("A folder by this name already exists in the selected folder." & vbCrLf & _
@@ -40,7 +40,7 @@ Public Class frmFolderEditor
 
         m_folder.Name = txtName.Text
 
-        If (Not CType(tvHierarchy.SelectedNode.Tag, FolderEntry) Is m_folder.Parent) Then
+        If (Not tvHierarchy.SelectedNode.Tag Is m_folder.Parent) Then
             ' Detach from the old parent before attaching, so the folder never sits under two
             ' parents.
             If (m_folder.Parent IsNot Nothing) Then m_folder.Parent.deleteFolderEntry(m_folder)
