@@ -7,7 +7,7 @@ Imports System.IO
 
 '*DATA STORE*
 ''' <summary>
-''' The Manager of all Bookmark data in				this application.
+''' The Manager of all Bookmark data in this application.
 ''' </summary>
 Public Class BookmarkManager
   ''' <summary>
@@ -97,7 +97,7 @@ Public Class BookmarkManager
     xw.Close()
   End Sub
   ''' <summary>
-  ''' Loads all the <b>FolderEntry</b> objects and <b>BookmarkEntry</b> objects into the <b>BookmarkNanager</b>.
+  ''' Loads all the <b>FolderEntry</b> objects and <b>BookmarkEntry</b> objects into the <b>BookmarkManager</b>.
   ''' </summary>
   ''' <param name="Element"></param>
   ''' <param name="Folder"></param>
@@ -135,7 +135,7 @@ Public Class BookmarkManager
     Next
   End Sub
   ''' <summary>
-  ''' Saves all the <b>FolderEntry</b> objects and <b>BookmarkEntry</b> objects into the <b>BookmarkNanager</b>.
+  ''' Saves all the <b>FolderEntry</b> objects and <b>BookmarkEntry</b> objects into the <b>BookmarkManager</b>.
   ''' </summary>
   ''' <param name="xw"></param>
   ''' <param name="MainFolder"></param>
@@ -412,7 +412,7 @@ Public Class BookmarkEntry
 	''' <summary>
 	''' The <b>Description</b> property contains the description of the bookmark.
 	''' </summary>
-	''' <value>The description of the cu<see cref="BookmarkEntry">bookmark</see>.</value>
+	''' <value>The description of the <see cref="BookmarkEntry">bookmark</see>.</value>
 	''' <returns>The <b>String</b> that represents the bookmarked entry.</returns>
 	''' <remarks></remarks>
 	Private m_description As String
@@ -429,7 +429,7 @@ Public Class BookmarkEntry
   ''' <summary>
   ''' The <b>Name</b> property contains the name of the bookmark.
   ''' </summary>
-  ''' <value>The name of the C<see cref="BookmarkEntry">bookmark</see>.</value>
+  ''' <value>The name of the <see cref="BookmarkEntry">bookmark</see>.</value>
   ''' <returns>The name of the bookmark.</returns>
   ''' <remarks></remarks>
   Public Property Name() As String
@@ -444,7 +444,7 @@ Public Class BookmarkEntry
   ''' <summary>
   ''' The <b>URL</b> property contains the URL of the bookmark.
   ''' </summary>
-  ''' <value>The URL of a bookmark of the cu<see cref="BookmarkEntry">bookmark</see>.</value>
+  ''' <value>The URL of a bookmark of the <see cref="BookmarkEntry">bookmark</see>.</value>
   ''' <returns>The URL of a bookmark in a <b>String</b> format.</returns>
   ''' <remarks></remarks>
   Public Property URL() As String
@@ -475,7 +475,7 @@ Public Class BookmarkEntry
   ''' The <b>Parent</b> property contains the parent of the bookmark, to which the book is nested or leaf off from.
   ''' This implementation allows easy deletion and move of bookmarks.
   ''' </summary>
-  ''' <value>The parent of the given C<see cref="BookmarkEntry">bookmark</see>.</value>
+  ''' <value>The parent of the given <see cref="BookmarkEntry">bookmark</see>.</value>
   ''' <returns>The parent folder of the given <see cref="BookmarkEntry">BookmarkEntry</see>.</returns>
   ''' <remarks></remarks>
   Public Property Parent() As FolderEntry
